@@ -40,6 +40,10 @@ Public Class FormMain
         System.Diagnostics.Process.Start("mailto:author@maker.example")
     End Sub
 
+    Private Sub NumericUpDownJoulesPerStep_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDownJoulesPerStep.ValueChanged
+        OutputPower = Convert.ToDouble(NumericUpDownJoulesPerStep.Value)
+    End Sub
+
     Private Sub NumericUpDownSimulationSpeedFactor_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDownSimulationSpeedFactor.ValueChanged
         SpeedFactor = Convert.ToInt32(NumericUpDownSimulationSpeedFactor.Value)
     End Sub
@@ -96,7 +100,8 @@ Public Class FormMain
     End Sub
     Public Sub SimulationStep(ByVal StepCounter As Integer)
         ' Reset each step so the orange mark shows only on steps where the controller ran.
-        LabelSampleInterval.BackColor = originalColor
+        ' The label belongs to the window's thread, so both colours are handed to it.
+        LabelSampleInterval.BeginInvoke(Sub() LabelSampleInterval.BackColor = originalColor)
 
         If CheckBoxOn.Checked Then
             ' Each step stands for one simulated second, so the controller clock advances 1000 per
@@ -106,7 +111,7 @@ Public Class FormMain
             ' The controller runs only every Nth step; with the default interval of 5 that is
             ' steps 0, 5, 10 and so on.
             If StepCounter Mod APID.GetSampleTime = 0 Then
-                LabelSampleInterval.BackColor = Color.Orange  ' let you see if the controller is updated or not
+                LabelSampleInterval.BeginInvoke(Sub() LabelSampleInterval.BackColor = Color.Orange)  ' let you see if the controller is updated or not
 
                 APID.Input = ObjPhysics.GetThermometer()
                 APID.Compute()

@@ -42,7 +42,7 @@ Partial Public Class Graph
         ' Show at most one image width of the newest samples, or everything while fewer exist.
         Dim Start As Integer = IIf(ObjPhysics.ObjTime.Counter <= ImgSize.Width, _
                                    0, _
-                                   ObjPhysics.ObjTime.Counter - ImgSize.Width - 1)
+                                   ObjPhysics.ObjTime.Counter - ImgSize.Width)
         Dim Length As Integer = IIf(ObjPhysics.ObjTime.Counter < ImgSize.Width, _
                                     ObjPhysics.ObjTime.Counter, _
                                     ImgSize.Width)
