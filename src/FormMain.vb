@@ -23,8 +23,10 @@ Public Class FormMain
         t.Start()
     End Sub
     Private Sub FormMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' The simulation loop checks this flag after each sleep and then ends.
+        ' The simulation loop checks this flag after each sleep and then ends; waiting for it keeps
+        ' a step still running off the controls that closing disposes.
         tStop = True
+        t.Join()
     End Sub
 
     Private Sub FormMain_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
@@ -46,6 +48,10 @@ Public Class FormMain
 
     Private Sub NumericUpDownSimulationSpeedFactor_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDownSimulationSpeedFactor.ValueChanged
         SpeedFactor = Convert.ToInt32(NumericUpDownSimulationSpeedFactor.Value)
+    End Sub
+
+    Private Sub NumericUpDownHeatLoss_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NumericUpDownHeatLoss.ValueChanged
+        ObjPhysics.HeatLossPercentage = NumericUpDownHeatLoss.Value
     End Sub
 
     Private Sub CheckBoxOn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxOn.CheckedChanged
@@ -121,12 +127,14 @@ Public Class FormMain
             End If
         End If
 
-        ObjPhysics.HeatLossPercentage = NumericUpDownHeatLoss.Value
         ObjPhysics.AddJoules(OutputPower)
     End Sub
     Public Sub ResizeImage()
+        ' The bitmap replaced here is freed once the picture box shows the new one.
+        Dim OldImage As Image = Image
         Image = New System.Drawing.Bitmap(PictureBoxGraph.Width, PictureBoxGraph.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         PictureBoxGraph.Image = Image
+        OldImage?.Dispose()
     End Sub
     Public Sub DrawGraph()
         ObjGraph.DrawGraph(ObjPhysics)

@@ -1,11 +1,12 @@
 Partial Public Class Graph
     ''' <summary>
     ''' Draws into the given bitmap from now on; FormMain calls this again with a new bitmap after
-    ''' a resize.
+    ''' a resize, and the Graphics of the old one is freed.
     ''' </summary>
     Public Sub SetupGraphics(ByVal Image As Image)
         Img = Image
         ImgSize = Image.Size
+        G?.Dispose()
         G = Graphics.FromImage(Img)
     End Sub
     ''' <summary>

@@ -12,6 +12,7 @@ Partial Public Class Graph
     Private Points As PointF()
     Private FontBrush As New SolidBrush(Color.FromArgb(191, 0, 0, 255))
     Private Font As New Font("Consolas", 8)
+    Private ZeroFont As New Font("Segoe UI", 8)
     Private FontHeight As Integer = Font.Height
     Private ScaleY As Double = 2
 
@@ -54,7 +55,7 @@ Partial Public Class Graph
         End If
 
         G.DrawString("0 C", _
-                     New Font("Segoe UI", 8), FontBrush, _
+                     ZeroFont, FontBrush, _
                      New PointF(0, ImgSize.Height - FontHeight))
 
         ' The top row is Height / ScaleY degrees, e.g. 400 / 2 gives "200 C".

@@ -34,8 +34,10 @@ Public Class PID
     Public Function GetOutput(ByVal PV As Double) As Double
         Dim Error_ As Double = SP - PV
         P = Kp * Error_
-        ' The integral grows by error × dt on every call with no bound of its own.
+        ' The integral grows by error × dt on every call; with IClamping its share Ki × I is held
+        ' within the output limits, as in ArduinoPID, so it cannot wind up.
         I += Error_ * dt
+        If IClamping And Ki <> 0 Then I = Math.Min(Math.Max(Ki * I, OutputMinimum), OutputMaximum) / Ki
         ' Right after Parameters PreviousError is 0, so the first call sees the whole error as a
         ' step.
         D = Kd * (Error_ - PreviousError) / dt

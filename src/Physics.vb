@@ -25,9 +25,11 @@ Public Class Physics
         Return TotalJoules / SpecificHeatCapacity / Mass
     End Function
     Public Function GetThermometer() As Double
-        If ThermometerDelay > ObjTime.Counter Then Return AmbientTemperature
+        ' Delay 0, like 1, shows the newest sample.
+        Dim Delay As Double = Math.Max(ThermometerDelay, 1)
+        If Delay > ObjTime.Counter Then Return AmbientTemperature
         ' The reading lags by ThermometerDelay samples, e.g. Counter 100 and delay 60 give sample
         ' 40; until then it shows ambient.
-        Return ObjTime.TemperatureList(ObjTime.Counter - ThermometerDelay)
+        Return ObjTime.TemperatureList(ObjTime.Counter - Delay)
     End Function
 End Class

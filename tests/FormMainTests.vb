@@ -70,6 +70,10 @@ Public Class FormMainTests
         Form.NumericUpDownJoulesPerStep.Value = 0
         Form.NumericUpDownHeatLoss.Value = 100
         Assert.True(WaitFor(Function() Water().GetTemperature() < 21.001))
+        ' Text being typed into the box stays as typed: the simulation thread does not read it.
+        Form.NumericUpDownHeatLoss.Controls.OfType(Of TextBox).First.Text = "0.5"
+        Assert.True(StepsLater(20))
+        Assert.Equal("0.5", Form.NumericUpDownHeatLoss.Text)
     End Sub
 
     <Fact>
@@ -122,9 +126,10 @@ Public Class FormMainTests
     <Fact>
     Public Sub CloseEndsTheSimulationThread()
         Form.Close()
-        ' Ended by its stop flag, not by touching the closed window.
+        ' Ended by its stop flag, and already ended when Close returns, so no step touches the
+        ' closed window.
         Assert.True(Form.tStop)
-        Assert.True(Form.t.Join(5000))
+        Assert.False(Form.t.IsAlive)
     End Sub
 
     <Fact>

@@ -19,6 +19,9 @@ Public Class PhysicsTests
             If Water.ObjTime.Counter < 3 Then Assert.Equal(21.0, Water.GetThermometer())
         Next
         Assert.Equal(31.0, Water.GetThermometer())
+        Water.ThermometerDelay = 0 ' no lag: the newest sample, and ambient before any
+        Assert.Equal(33.0, Water.GetThermometer())
+        Assert.Equal(21.0, New Physics With {.ThermometerDelay = 0}.GetThermometer())
     End Sub
 End Class
 
