@@ -60,7 +60,7 @@ Public Class ArduinoPID
         ' The sign comes from the controller direction, so the gains themselves must be
         ' non-negative.
         If Kp < 0 Or Ki < 0 Or Kd < 0 Then Throw New System.Exception("Can't accept negative PID parametes")
-        Dim SampleTimeInSec As Double = CDbl(SampleTime / 1000)
+        Dim SampleTimeInSec As Double = SampleTime / 1000
         Me.kp = Kp
         ' Example at 500 ms: Ki 2 gives ki 1, and Kd 2 gives kd 4.
         Me.ki = Ki * SampleTimeInSec
@@ -77,10 +77,10 @@ Public Class ArduinoPID
         If NewSampleTime > 0 Then
             ' Rescales the stored gains: going from 1000 to 500 ms gives ratio 0.5, which halves
             ' ki and doubles kd. Zero or negative values are ignored.
-            Dim ratio As Double = CDbl(NewSampleTime / SampleTime)
+            Dim ratio As Double = NewSampleTime / SampleTime
             ki *= ratio
             kd /= ratio
-            SampleTime = CULng(NewSampleTime)
+            SampleTime = NewSampleTime
         End If
     End Sub
 
